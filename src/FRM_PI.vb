@@ -80,7 +80,7 @@ Public Class FRM_PI
         ycrusher_launcher = New System.Diagnostics.Process()
         AddHandler ycrusher_launcher.OutputDataReceived, AddressOf ycrusher_launcher_output
         Dim P_start As New ProcessStartInfo
-        P_start.FileName = "y-cruncher\y-cruncher.exe"
+        P_start.FileName = "y-cruncher/y-cruncher.exe"
         P_start.RedirectStandardInput = True
         P_start.RedirectStandardOutput = True
         P_start.UseShellExecute = False
@@ -103,7 +103,7 @@ Public Class FRM_PI
                 ycrusher = New System.Diagnostics.Process()
                 AddHandler ycrusher.OutputDataReceived, AddressOf ycrusher_output
                 Dim P_start As New ProcessStartInfo
-                P_start.FileName = "y-cruncher\Binaries\" + versione + ".exe"
+                P_start.FileName = Application.StartupPath + "/y-cruncher/Binaries/" + versione + ".exe"
                 P_start.Verb = "runas"
                 P_start.RedirectStandardInput = True
                 P_start.RedirectStandardOutput = True
@@ -113,7 +113,7 @@ Public Class FRM_PI
                 If Not System.IO.Directory.Exists(Application.StartupPath + "\Risultati PI") Then
                     System.IO.Directory.CreateDirectory(Application.StartupPath + "\Risultati PI")
                 End If
-                P_start.WorkingDirectory = Application.StartupPath + "\Risultati PI\"
+                P_start.WorkingDirectory = Application.StartupPath + "/Risultati PI/"
                 ycrusher.StartInfo = P_start
                 ycrusher.Start()
                 ycrusher_input = ycrusher.StandardInput

@@ -216,11 +216,12 @@ ByVal windowTitle As String) As IntPtr
         If Not OHM_NumeroCPU = 0 Then
             TLV_Temp.ViewOptions.ShowPlusMinus = True
             Dim IndiceCPU As Integer = 0
-            Dim IndiceLoad As Integer = 0
-            Dim IndiceTemp As Integer = 0
             For Each hardwareItem As Hardware.IHardware In MioComputer.Hardware
                 hardwareItem.Update()
                 If hardwareItem.HardwareType = Hardware.HardwareType.CPU Then
+                    ' Each CPU's sensor rows are counted from 0 under its own node.
+                    Dim IndiceLoad As Integer = 0
+                    Dim IndiceTemp As Integer = 0
                     TLV_Temp.Nodes.Add(hardwareItem.Name)
                     TLV_Temp.Nodes(IndiceCPU).ExpandAll()
                     TLV_Temp.Nodes(IndiceCPU).ImageId = 1
@@ -235,15 +236,15 @@ ByVal windowTitle As String) As IntPtr
                     OHM_NomeCPU = hardwareItem.Name
                     For Each sensore As Hardware.ISensor In hardwareItem.Sensors
                         If sensore.SensorType = Hardware.SensorType.Temperature Then
-                            TLV_Temp.Nodes(0).Nodes(0).Nodes.Add(sensore.Name)
-                            TLV_Temp.Nodes(0).Nodes(0).Nodes(IndiceTemp)(1) = CStr(Math.Round(Double.Parse(CStr(sensore.Value)), 1)) + "°C"
-                            TLV_Temp.Nodes(0).Nodes(0).Nodes(IndiceTemp)(2) = CStr(Math.Round(Double.Parse(CStr(sensore.Max)), 1)) + "°C"
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(0).Nodes.Add(sensore.Name)
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(0).Nodes(IndiceTemp)(1) = CStr(Math.Round(Double.Parse(CStr(sensore.Value)), 1)) + "°C"
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(0).Nodes(IndiceTemp)(2) = CStr(Math.Round(Double.Parse(CStr(sensore.Max)), 1)) + "°C"
                             IndiceTemp += 1
                         End If
                         If sensore.SensorType = Hardware.SensorType.Load Then
-                            TLV_Temp.Nodes(0).Nodes(1).Nodes.Add(sensore.Name)
-                            TLV_Temp.Nodes(0).Nodes(1).Nodes(IndiceLoad)(1) = CStr(Math.Round(Double.Parse(CStr(sensore.Value)), 1)) + "%"
-                            TLV_Temp.Nodes(0).Nodes(1).Nodes(IndiceLoad)(2) = CStr(Math.Round(Double.Parse(CStr(sensore.Max)), 1)) + "%"
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(1).Nodes.Add(sensore.Name)
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(1).Nodes(IndiceLoad)(1) = CStr(Math.Round(Double.Parse(CStr(sensore.Value)), 1)) + "%"
+                            TLV_Temp.Nodes(IndiceCPU).Nodes(1).Nodes(IndiceLoad)(2) = CStr(Math.Round(Double.Parse(CStr(sensore.Max)), 1)) + "%"
                             IndiceLoad += 1
                         End If
                     Next
@@ -262,11 +263,12 @@ ByVal windowTitle As String) As IntPtr
         Aggiorna_Valori_OHM()
         If Not OHM_NumeroCPU = 0 Then
             Dim IndiceCPU As Integer = 0
-            Dim IndiceLoad As Integer = 0
-            Dim IndiceTemp As Integer = 0
             For Each hardwareItem As Hardware.IHardware In MioComputer.Hardware
                 hardwareItem.Update()
                 If hardwareItem.HardwareType = Hardware.HardwareType.CPU Then
+                    ' Each CPU's sensor rows are counted from 0 under its own node.
+                    Dim IndiceLoad As Integer = 0
+                    Dim IndiceTemp As Integer = 0
                     For Each sensore As Hardware.ISensor In hardwareItem.Sensors
                         If sensore.SensorType = Hardware.SensorType.Temperature Then
                             TLV_Temp.Nodes(IndiceCPU).Nodes(0).Nodes(IndiceTemp)(1) = CStr(Math.Round(Double.Parse(CStr(sensore.Value)), 1)) + "°C"
@@ -456,9 +458,9 @@ ByVal windowTitle As String) As IntPtr
             LinProcess = New Process
             ' Chooses the 32- or 64-bit linpack binary from the identifier of processor 0.
             If Architettura_CPU() = "32" Then
-                LinProcess.StartInfo.FileName = "Linpack\32 bit\linpack.exe"
+                LinProcess.StartInfo.FileName = "Linpack/32 bit/linpack.exe"
             Else
-                LinProcess.StartInfo.FileName = "Linpack\64 bit\linpack.exe"
+                LinProcess.StartInfo.FileName = "Linpack/64 bit/linpack.exe"
             End If
             LinProcess.StartInfo.Arguments = """Linpack\Input\" + LinInputFileName + """"
             LinProcess.StartInfo.CreateNoWindow = True
@@ -596,9 +598,9 @@ ByVal windowTitle As String) As IntPtr
                     ' identical problem.
                     LinProcess = New Process
                     If Architettura_CPU() = "32" Then
-                        LinProcess.StartInfo.FileName = "Linpack\32 bit\linpack.exe"
+                        LinProcess.StartInfo.FileName = "Linpack/32 bit/linpack.exe"
                     Else
-                        LinProcess.StartInfo.FileName = "Linpack\64 bit\linpack.exe"
+                        LinProcess.StartInfo.FileName = "Linpack/64 bit/linpack.exe"
                     End If
                     LinProcess.StartInfo.Arguments = """Linpack\Input\" + LinInputFileName + """"
                     LinProcess.StartInfo.CreateNoWindow = True
@@ -735,6 +737,9 @@ ByVal windowTitle As String) As IntPtr
 
     Private Sub MEN_Benchmark_PIGreco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MEN_Benchmark_PIGreco.Click
         FRM_PI.ShowDialog()
+        ' FRM_PI only hides when closed; Mono gives back the windows a dialog disabled only when it
+        ' really closes.
+        Me.Enabled = True
     End Sub
 #End Region
 #Region "Licenze"
