@@ -77,8 +77,10 @@ Public Class FRM_TempAndStress
     Public Sub Svuota_Cartella(ByVal Percorso As String)
         ' GetFiles throws if the folder does not exist. In Avvio that reaches the Catch in Load.
         For Each file As String In My.Computer.FileSystem.GetFiles(Percorso)
+            ' Mono's overload without the cancel option deletes a folder of that name, not the file.
             My.Computer.FileSystem.DeleteFile(file, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
-                                              Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                                              Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
+                                              Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
         Next
     End Sub
     Public Function Stringa_Casuale(ByVal lunghezza As Integer) As String

@@ -80,8 +80,15 @@ Public Class App
         Dim box As Form = WaitFor(Function() Forms().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" And f.Visible), seconds)
         Dim message As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
         Dim title As String = Ui(box, Function() box.Text)
-        box.Invoke(New Action(Sub() box.DialogResult = DialogResult.OK))
-        WaitFor(Function() Not Forms().Contains(box))
+        ' Mono may miss an answer given while the box is still being shown: it is given until the box goes.
+        WaitFor(Function()
+                    If Not Forms().Contains(box) Then Return True
+                    Try
+                        box.BeginInvoke(New Action(Sub() box.DialogResult = DialogResult.OK))
+                    Catch ex As InvalidOperationException
+                    End Try
+                    Return False
+                End Function)
         Return title & "|" & message
     End Function
 

@@ -1,0 +1,39 @@
+Imports System.IO
+Imports Temp_and_Stress
+
+''' <summary>The pi benchmark of FRM_PI, run with the y-cruncher stand-in.</summary>
+Public Class PiTests
+    Private App As App
+
+    <TearDown>
+    Public Sub Quit()
+        App.Quit()
+    End Sub
+
+    <Test>
+    Public Sub OneMillionDigitsShowTheTimeTaken()
+        Dim digits As String = Path.Combine(Application.StartupPath, "Risultati PI", "Pi - 1000 digits.txt")
+        If File.Exists(digits) Then File.Delete(digits)
+        App = New App()
+        App.Click("MEN_Benchmark_PIGreco")
+        Dim pi As FRM_PI = App.WaitFor(Function() App.Forms().OfType(Of FRM_PI).FirstOrDefault(Function(f) f.Visible))
+        Dim button As Button = CType(App.Part(pi, "BTN_Bench"), Button)
+        pi.Invoke(New Action(Sub()
+                                 CType(App.Part(pi, "CMB_Decimali"), ComboBox).SelectedIndex = 0
+                                 CType(App.Part(pi, "CMB_Thread"), ComboBox).SelectedIndex = 0
+                                 button.PerformClick()
+                             End Sub))
+        Assert.That(App.Ui(pi, Function() button.Enabled), [Is].False)
+
+        Assert.That(App.Answer(60), [Does].Match("^Benchmark completed\|Pi computed in \d+\.\d{3} seconds\.\r\nThe digits were verified and are correct\.$"))
+        App.WaitFor(Function() App.Ui(pi, Function() button.Enabled))
+        Assert.That(File.ReadAllText(digits), [Does].StartWith("3.14159265358979323846").And.Length.EqualTo(1002))
+        App.CloseDialog(pi)
+
+        ' Opened again, it keeps the size and the threads chosen.
+        App.Click("MEN_Benchmark_PIGreco")
+        App.WaitFor(Function() pi.Visible)
+        Assert.That(App.Ui(pi, Function() CType(App.Part(pi, "CMB_Decimali"), ComboBox).SelectedIndex & " " & CType(App.Part(pi, "CMB_Thread"), ComboBox).SelectedIndex), [Is].EqualTo("0 0"))
+        App.CloseDialog(pi)
+    End Sub
+End Class
