@@ -52,7 +52,7 @@ Namespace Hardware
     End Interface
 
     Public Class Computer
-        Private Cpus As New List(Of IHardware)
+        Private ReadOnly Cpus As New List(Of IHardware)
         Private Board As IHardware
 
         Public Property CPUEnabled As Boolean
@@ -67,7 +67,8 @@ Namespace Hardware
             For i As Integer = 0 To physicalIds.Count - 1
                 ' CPU chips are handed out in order; a surplus goes to the last CPU.
                 Dim index As Integer = i
-                Cpus.Add(New Cpu(i, physicalIds(i), cpuChips.Where(Function(c, k) Math.Min(k, physicalIds.Count - 1) = index),
+                Cpus.Add(New Cpu(i, processors.Where(Function(p) p.PhysicalId = physicalIds(index)).ToList(),
+                                 cpuChips.Where(Function(c, k) Math.Min(k, physicalIds.Count - 1) = index),
                                  If(i < busClocks.Count, busClocks(i), 0)))
             Next
             Board = New Mainboard(chips.Except(cpuChips))
@@ -89,50 +90,25 @@ Namespace Hardware
 
     Friend Class Sensor
         Implements ISensor
-        Private ReadOnly Owner As IHardware
-        Private ReadOnly SensorName As String
-        Private ReadOnly Type As SensorType
-        Private Current As Single
-        Private Highest As Single
         Private HasValue As Boolean
 
         Public Sub New(ByVal owner As IHardware, ByVal name As String, ByVal type As SensorType)
-            Me.Owner = owner
-            SensorName = name
-            Me.Type = type
-        End Sub
-
-        Public Sub SetValue(ByVal value As Single)
-            Current = value
-            If Not HasValue Or value > Highest Then Highest = value
-            HasValue = True
+            Hardware = owner
+            Me.Name = name
+            SensorType = type
         End Sub
 
         Public ReadOnly Property Name As String Implements ISensor.Name
-            Get
-                Return SensorName
-            End Get
-        End Property
         Public ReadOnly Property SensorType As SensorType Implements ISensor.SensorType
-            Get
-                Return Type
-            End Get
-        End Property
         Public ReadOnly Property Value As Single Implements ISensor.Value
-            Get
-                Return Current
-            End Get
-        End Property
         Public ReadOnly Property Max As Single Implements ISensor.Max
-            Get
-                Return Highest
-            End Get
-        End Property
         Public ReadOnly Property Hardware As IHardware Implements ISensor.Hardware
-            Get
-                Return Owner
-            End Get
-        End Property
+
+        Public Sub SetValue(ByVal value As Single)
+            _Value = value
+            If Not HasValue Or value > Max Then _Max = value
+            HasValue = True
+        End Sub
     End Class
 
     ''' <summary>A sensor read from a hwmon file, whose value is scaled by Divisor.</summary>
@@ -159,31 +135,16 @@ Namespace Hardware
         Implements IHardware
         Protected ReadOnly SensorList As New List(Of ISensor)
         Protected ReadOnly SubList As New List(Of IHardware)
-        Private ReadOnly HardwareName As String
-        Private ReadOnly Type As HardwareType
-        Private ReadOnly Id As Identifier
 
         Protected Sub New(ByVal name As String, ByVal type As HardwareType, ByVal id As String)
-            HardwareName = name
-            Me.Type = type
-            Me.Id = New Identifier(id)
+            Me.Name = name
+            HardwareType = type
+            Identifier = New Identifier(id)
         End Sub
 
         Public ReadOnly Property Name As String Implements IHardware.Name
-            Get
-                Return HardwareName
-            End Get
-        End Property
         Public ReadOnly Property HardwareType As HardwareType Implements IHardware.HardwareType
-            Get
-                Return Type
-            End Get
-        End Property
         Public ReadOnly Property Identifier As Identifier Implements IHardware.Identifier
-            Get
-                Return Id
-            End Get
-        End Property
         Public ReadOnly Property Sensors As ISensor() Implements IHardware.Sensors
             Get
                 Return SensorList.ToArray()
@@ -208,7 +169,6 @@ Namespace Hardware
     ''' <summary>One physical CPU: its cores' clocks and loads, and the temperatures of its chips.</summary>
     Friend Class Cpu
         Inherits HardwareBase
-        Private ReadOnly PhysicalId As Integer
         ' Each core's logical processors, by core id.
         Private ReadOnly Cores As List(Of Integer())
         Private ReadOnly Clocks As New List(Of Sensor)
@@ -217,11 +177,10 @@ Namespace Hardware
         ' The /proc/stat counters (busy, total) of each core at the last Update; the last is the total.
         Private Previous As Long()()
 
-        Public Sub New(ByVal index As Integer, ByVal physicalId As Integer, ByVal chips As IEnumerable(Of String), ByVal busClock As Integer)
-            MyBase.New(LinuxFiles.CpuInfo().First(Function(p) p.PhysicalId = physicalId).ModelName, HardwareType.CPU, "/cpu/" & index)
-            Me.PhysicalId = physicalId
-            Cores = LinuxFiles.CpuInfo().Where(Function(p) p.PhysicalId = physicalId) _
-                .GroupBy(Function(p) p.CoreId).OrderBy(Function(g) g.Key) _
+        ''' <summary>The CPU of these logical processors, with the temperatures of these hwmon chips.</summary>
+        Public Sub New(ByVal index As Integer, ByVal processors As List(Of Processor), ByVal chips As IEnumerable(Of String), ByVal busClock As Integer)
+            MyBase.New(processors(0).ModelName, HardwareType.CPU, "/cpu/" & index)
+            Cores = processors.GroupBy(Function(p) p.CoreId).OrderBy(Function(g) g.Key) _
                 .Select(Function(g) g.Select(Function(p) p.Processor).ToArray()).ToList()
             Dim coreNumber As Integer = 0
             For Each chip As String In chips
