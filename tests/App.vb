@@ -75,6 +75,12 @@ Public Class App
         window.BeginInvoke(New Action(Sub() CallByName(target, "PerformClick", CallType.Method)))
     End Sub
 
+    ''' <summary>Opens a window from a menu item of the main window and waits for it to be shown.</summary>
+    Public Function Open(Of T As Form)(ByVal item As String) As T
+        Click(item)
+        Return WaitFor(Function() Forms().OfType(Of T).FirstOrDefault(Function(f) f.Visible))
+    End Function
+
     ''' <summary>Waits for a message box, closes it, and gives its title and text as "title|text".</summary>
     Public Shared Function Answer(Optional ByVal seconds As Integer = 20) As String
         Dim box As Form = WaitFor(Function() Forms().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" And f.Visible), seconds)

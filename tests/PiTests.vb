@@ -15,8 +15,7 @@ Public Class PiTests
         Dim digits As String = Path.Combine(Application.StartupPath, "Risultati PI", "Pi - 1000 digits.txt")
         If File.Exists(digits) Then File.Delete(digits)
         App = New App()
-        App.Click("MEN_Benchmark_PIGreco")
-        Dim pi As FRM_PI = App.WaitFor(Function() App.Forms().OfType(Of FRM_PI).FirstOrDefault(Function(f) f.Visible))
+        Dim pi As FRM_PI = App.Open(Of FRM_PI)("MEN_Benchmark_PIGreco")
         Dim button As Button = CType(App.Part(pi, "BTN_Bench"), Button)
         pi.Invoke(New Action(Sub()
                                  CType(App.Part(pi, "CMB_Decimali"), ComboBox).SelectedIndex = 0

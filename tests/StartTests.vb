@@ -10,12 +10,6 @@ Public Class StartTests
         App.Quit()
     End Sub
 
-    ''' <summary>Opens a window from a menu item and waits for it to be shown.</summary>
-    Private Function Open(Of T As Form)(ByVal item As String) As T
-        App.Click(item)
-        Return App.WaitFor(Function() App.Forms().OfType(Of T).FirstOrDefault(Function(f) f.Visible))
-    End Function
-
     <Test>
     Public Sub StartShowsTheMainWindowInEnglish()
         App = New App("en-US")
@@ -38,14 +32,14 @@ Public Class StartTests
         App.WaitFor(Function() App.Text("BTN_StartStop") = "Stressa!")
         Assert.That(App.Text("TXT_NumeroThread"), [Is].EqualTo("automatico"))
         Assert.That(App.Text("MEN_File_Esci"), [Is].EqualTo("Esci"))
-        Dim pi As FRM_PI = Open(Of FRM_PI)("MEN_Benchmark_PIGreco")
+        Dim pi As FRM_PI = App.Open(Of FRM_PI)("MEN_Benchmark_PIGreco")
         Assert.That(App.Ui(pi, Function() pi.Text) & "|" & App.Text("BTN_Bench", pi), [Is].EqualTo("Benchmark - PI Greco|Avvia il benchmark!"))
         App.CloseDialog(pi)
 
         App.Click("MEN_FlagENG")
         App.WaitFor(Function() App.Text("BTN_StartStop") = "Stress!")
         Assert.That(App.Text("TXT_NumeroThread"), [Is].EqualTo("automatic"))
-        Dim info As FRM_Info = Open(Of FRM_Info)("MEN_Info")
+        Dim info As FRM_Info = App.Open(Of FRM_Info)("MEN_Info")
         Assert.That(App.Text("LBL_LinX", info), [Is].EqualTo("Special thanks to Alexander Gusev" & vbCrLf & "Author of LinX"))
         App.CloseDialog(info)
     End Sub
@@ -53,7 +47,7 @@ Public Class StartTests
     <Test>
     Public Sub InfoPlacesEachLinkOverItsName()
         App = New App("it-IT")
-        Dim info As FRM_Info = Open(Of FRM_Info)("MEN_Info")
+        Dim info As FRM_Info = App.Open(Of FRM_Info)("MEN_Info")
         Dim links As New Dictionary(Of String, String) From {
             {"LBL_Linpack", "Linpack"}, {"LBL_OHM", "Open Hardware Monitor"}, {"LBL_TreeListView", "TreeView with Columns"},
             {"LBL_ycruncher", "y-cruncher"}, {"LBL_LinX", "LinX"}, {"LBL_Icone", "Yusuke Kamiyamane"}}
