@@ -87,14 +87,19 @@ Public Class FRM_PI
         P_start.CreateNoWindow = True
 
         ycrusher_launcher.StartInfo = P_start
-        ycrusher_launcher.Start()
-        ycrusher_launcher.BeginOutputReadLine()
+        Try
+            ycrusher_launcher.Start()
+            ycrusher_launcher.BeginOutputReadLine()
+        Catch ex As Exception
+            MsgBox(FRM_TempAndStress.STR(2) + ex.Message, vbOKOnly + vbCritical, FRM_TempAndStress.STR(3))
+            Me.Invoke(New Imposta_Stato_BTN_Bench_Delegate(AddressOf Imposta_Stato_BTN_Bench), New Object() {True})
+        End Try
 
     End Sub
     Private Sub ycrusher_launcher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
         Try
             ' e.Data is Nothing when the stream ends. The StartsWith exception then lands in the
-            ' empty Catch.
+            ' Catch, which reports only a benchmark that failed to start.
             If e.Data.StartsWith("Version:") Then
                 ' Skips "Version:" plus the following space (9 characters). The rest names the
                 ' executable under Binaries.
@@ -126,11 +131,20 @@ Public Class FRM_PI
 
             End If
         Catch ex As Exception
+            If e.Data IsNot Nothing Then
+                MsgBox(FRM_TempAndStress.STR(2) + ex.Message, vbOKOnly + vbCritical, FRM_TempAndStress.STR(3))
+                Me.Invoke(New Imposta_Stato_BTN_Bench_Delegate(AddressOf Imposta_Stato_BTN_Bench), New Object() {True})
+            End If
         End Try
     End Sub
     Private Sub ycrusher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
         Try
             StringaOUT = e.Data
+            ' The output ends without the success line when the benchmark fails or crashes; the
+            ' button comes back then too.
+            If StringaOUT Is Nothing Then
+                Me.Invoke(New Imposta_Stato_BTN_Bench_Delegate(AddressOf Imposta_Stato_BTN_Bench), New Object() {True})
+            End If
             ' Prompts are matched verbatim. Any change in the benchmark's wording leaves that
             ' prompt unanswered.
             If StringaOUT = "Enter your choice:" Then
@@ -166,7 +180,6 @@ Public Class FRM_PI
                 Catch ex As Exception
                     MsgBox(ex.ToString)
                 End Try
-                ' Only the success line re-enables the button.
                 Me.Invoke(New Imposta_Stato_BTN_Bench_Delegate(AddressOf Imposta_Stato_BTN_Bench), New Object() {True})
             End If
         Catch ex As Exception

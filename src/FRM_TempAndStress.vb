@@ -102,6 +102,7 @@ Public Class FRM_TempAndStress
     Public Function Architettura_CPU() As String
         Dim RegistroCPU As RegistryKey = Registry.LocalMachine.OpenSubKey("Hardware\Description\System\CentralProcessor\0")
         Dim InfoCPU As String = RegistroCPU.GetValue("Identifier").ToString
+        RegistroCPU.Close()
         ' Any identifier without "x86" is treated as 64-bit.
         If InfoCPU.Contains("x86") Then
             Return "32"
@@ -501,8 +502,12 @@ ByVal windowTitle As String) As IntPtr
             TMR_TempoTrascorsoStressTest.Start()
         Else
             ' In endless mode no summary ever arrives, so averages and best values are added here
-            ' on stop. A test of fixed length that is stopped early gets no summary rows.
-            LinProcess.Kill()
+            ' on stop. A test of fixed length that is stopped early gets no summary rows. Linpack
+            ' may already have exited, or a restart may not have started yet; Kill then throws.
+            Try
+                LinProcess.Kill()
+            Catch
+            End Try
             LinpackDovrebbeEssereInEsecuzione = False
             Me.Invoke(New Imposta_Testo_BTN_StartStop_Delegate(AddressOf Imposta_Testo_BTN_StartStop), _
                       STR(20))
@@ -724,6 +729,7 @@ ByVal windowTitle As String) As IntPtr
                 MsgBox(STR(30), MsgBoxStyle.Exclamation, STR(18))
             End Try
         End If
+        bmp.Dispose()
     End Sub
     Private Sub MEN_Esci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MEN_File_Esci.Click
         Me.Close()
@@ -838,7 +844,8 @@ ByVal windowTitle As String) As IntPtr
     Public Sub Aggiorna_Traduzione_GUI()
         FRM_PI.Text = STR(34)
         FRM_Info.Text = STR(35)
-        If BTN_StartStop.Enabled Then
+        ' The button is never disabled; a running test keeps the stop label in the new language.
+        If Not LinpackDovrebbeEssereInEsecuzione Then
             BTN_StartStop.Text = STR(20)
         Else
             BTN_StartStop.Text = STR(27)

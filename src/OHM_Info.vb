@@ -67,6 +67,7 @@ Public Class OHM_Info
 
             Dim TempCore As Integer = 1
             Dim TempCPU As Integer = 1
+            Dim NumeroClock As Integer = 0
 
             For Each HardwareItem As OpenHardwareMonitor.Hardware.IHardware In MioComputer.Hardware
                 If HardwareItem.HardwareType = HardwareType.CPU Then
@@ -79,30 +80,37 @@ Public Class OHM_Info
                     For Each S As OpenHardwareMonitor.Hardware.ISensor In HardwareItem.Sensors
                         If S.Hardware.HardwareType = HardwareType.CPU Then
                             If S.SensorType = SensorType.Load Then
+                                ' A sensor name without "#n" (the total, the package) leaves
+                                ' TempCore at 0 and has no slot.
+                                TempCore = 0
                                 For I = 1 To NumeroCore
-                                    ' A sensor name without "#n" leaves TempCore at the core of
-                                    ' the previous sensor.
                                     If S.Name.ToString.Contains("#" & CStr(I)) Then TempCore = I
                                 Next
-                                ' The slot is TempCPU times TempCore, both counted from 1, so slot
-                                ' 0 stays unused; CPU 1, core 3 lands in slot 3.
-                                Utilizzo(TempCPU * TempCore) = CDbl(S.Value)
-                                UtilizzoMassimo(TempCPU * TempCore) = CDbl(S.Max)
+                                ' The cores of each CPU follow those of the CPU before, counted
+                                ' from 1, so slot 0 stays unused; CPU 2, core 3 of 4 lands in slot 7.
+                                If TempCore > 0 Then
+                                    Utilizzo((TempCPU - 1) * NumeroCore + TempCore) = CDbl(S.Value)
+                                    UtilizzoMassimo((TempCPU - 1) * NumeroCore + TempCore) = CDbl(S.Max)
+                                End If
                             End If
                             If S.SensorType = SensorType.Temperature Then
+                                TempCore = 0
                                 For I = 1 To NumeroCore
                                     If S.Name.ToString.Contains("#" & CStr(I)) Then TempCore = I
                                 Next
-                                Temperatura(TempCPU * TempCore) = CDbl(S.Value)
-                                TemperaturaMassima(TempCPU * TempCore) = CDbl(S.Max)
+                                If TempCore > 0 Then
+                                    Temperatura((TempCPU - 1) * NumeroCore + TempCore) = CDbl(S.Value)
+                                    TemperaturaMassima((TempCPU - 1) * NumeroCore + TempCore) = CDbl(S.Max)
+                                End If
                             End If
 
                             If S.SensorType = SensorType.Clock Then
                                 If Not S.Name.ToString.Contains("Bus") Then
+                                    NumeroClock = NumeroClock + 1
                                     If Frequenza <> 0 Then
-                                        ' Each clock is averaged with the running value, so later
-                                        ' cores weigh more: 3000, 3200 and 3400 give 3250.
-                                        Frequenza = (Frequenza + S.Value) / 2
+                                        ' The running mean of the core clocks: 3000, 3200 and
+                                        ' 3400 give 3200.
+                                        Frequenza = Frequenza + (S.Value - Frequenza) / NumeroClock
                                     Else
                                         Frequenza = S.Value
                                     End If

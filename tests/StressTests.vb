@@ -47,6 +47,26 @@ Public Class StressTests
     End Sub
 
     <Test>
+    Public Sub StopStaysStopThroughALanguageSwitchAndALinpackThatEnded()
+        App = New App()
+        Fill("50", "0", "automatic")
+        App.Click("BTN_StartStop")
+        App.WaitFor(Function() App.Text("BTN_StartStop") = "Stop!")
+        App.Click("MEN_FlagITA")
+        App.WaitFor(Function() App.Text("LBL_RAM") = "Memoria da utilizzare:")
+        Assert.That(App.Text("BTN_StartStop"), [Is].EqualTo("Ferma!"))
+
+        ' Linpack ends on its own, and stop is clicked before the next sensor tick sees it.
+        Dim linpack As Process = CType(App.Part(App.Main, "LinProcess"), Process)
+        App.Main.Invoke(New Action(Sub()
+                                       linpack.Kill()
+                                       linpack.WaitForExit()
+                                       CType(App.Part(App.Main, "BTN_StartStop"), Button).PerformClick()
+                                   End Sub))
+        Assert.That(App.Text("BTN_StartStop"), [Is].EqualTo("Stressa!"))
+    End Sub
+
+    <Test>
     Public Sub RefusedInputsWarnAndStartNothing()
         App = New App()
         Dim refused As New Dictionary(Of String(), String) From {
