@@ -606,6 +606,5 @@ Partial Class FRM_TempAndStress
     Friend WithEvents LBL_NumeroThread As System.Windows.Forms.Label
     Friend WithEvents LBL_TempoEsecuzioneStressTest As System.Windows.Forms.Label
     Friend WithEvents TMR_TempoTrascorsoStressTest As System.Windows.Forms.Timer
-    Friend WithEvents TreeListView1sdfg As CommonTools.TreeListView
     Friend WithEvents TMR_AggiornamentoSensori As System.Windows.Forms.Timer
 End Class
