@@ -4,9 +4,9 @@ Public Class FRM_PI
     Dim Decimali As Integer
     Dim DecimaliEstesi As Boolean
     Dim MultiThread As Boolean
-    Dim ycrusher_launcher As Process
-    Dim ycrusher As Process
-    Dim ycrusher_input As System.IO.StreamWriter
+    Dim ycruncher_launcher As Process
+    Dim ycruncher As Process
+    Dim ycruncher_input As System.IO.StreamWriter
     Dim Tempo As String
     Dim StringaOUT As String
     Dim StringaTEMP As String
@@ -77,8 +77,8 @@ Public Class FRM_PI
         Else
             MultiThread = False
         End If
-        ycrusher_launcher = New System.Diagnostics.Process()
-        AddHandler ycrusher_launcher.OutputDataReceived, AddressOf ycrusher_launcher_output
+        ycruncher_launcher = New System.Diagnostics.Process()
+        AddHandler ycruncher_launcher.OutputDataReceived, AddressOf ycruncher_launcher_output
         Dim P_start As New ProcessStartInfo
         P_start.FileName = "y-cruncher/y-cruncher.exe"
         P_start.RedirectStandardInput = True
@@ -86,17 +86,17 @@ Public Class FRM_PI
         P_start.UseShellExecute = False
         P_start.CreateNoWindow = True
 
-        ycrusher_launcher.StartInfo = P_start
+        ycruncher_launcher.StartInfo = P_start
         Try
-            ycrusher_launcher.Start()
-            ycrusher_launcher.BeginOutputReadLine()
+            ycruncher_launcher.Start()
+            ycruncher_launcher.BeginOutputReadLine()
         Catch ex As Exception
             MsgBox(FRM_TempAndStress.STR(2) + ex.Message, vbOKOnly + vbCritical, FRM_TempAndStress.STR(3))
             Me.Invoke(New Imposta_Stato_BTN_Bench_Delegate(AddressOf Imposta_Stato_BTN_Bench), New Object() {True})
         End Try
 
     End Sub
-    Private Sub ycrusher_launcher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
+    Private Sub ycruncher_launcher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
         Try
             ' e.Data is Nothing when the stream ends. The StartsWith exception then lands in the
             ' Catch, which reports only a benchmark that failed to start.
@@ -105,8 +105,8 @@ Public Class FRM_PI
                 ' executable under Binaries.
                 versione = e.Data.Substring(9).Trim
                 'Lancio y-cruncher
-                ycrusher = New System.Diagnostics.Process()
-                AddHandler ycrusher.OutputDataReceived, AddressOf ycrusher_output
+                ycruncher = New System.Diagnostics.Process()
+                AddHandler ycruncher.OutputDataReceived, AddressOf ycruncher_output
                 Dim P_start As New ProcessStartInfo
                 P_start.FileName = Application.StartupPath + "/y-cruncher/Binaries/" + versione + ".exe"
                 P_start.Verb = "runas"
@@ -119,15 +119,15 @@ Public Class FRM_PI
                     System.IO.Directory.CreateDirectory(Application.StartupPath + "\Risultati PI")
                 End If
                 P_start.WorkingDirectory = Application.StartupPath + "/Risultati PI/"
-                ycrusher.StartInfo = P_start
-                ycrusher.Start()
-                ycrusher_input = ycrusher.StandardInput
+                ycruncher.StartInfo = P_start
+                ycruncher.Start()
+                ycruncher_input = ycruncher.StandardInput
                 ' Each answer must reach the waiting prompt at once; buffered input would leave
                 ' the benchmark stalled.
-                ycrusher_input.AutoFlush = True
+                ycruncher_input.AutoFlush = True
 
 
-                ycrusher.BeginOutputReadLine()
+                ycruncher.BeginOutputReadLine()
 
             End If
         Catch ex As Exception
@@ -137,7 +137,7 @@ Public Class FRM_PI
             End If
         End Try
     End Sub
-    Private Sub ycrusher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
+    Private Sub ycruncher_output(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs)
         Try
             StringaOUT = e.Data
             ' The output ends without the success line when the benchmark fails or crashes; the
@@ -148,20 +148,20 @@ Public Class FRM_PI
             ' Prompts are matched verbatim. Any change in the benchmark's wording leaves that
             ' prompt unanswered.
             If StringaOUT = "Enter your choice:" Then
-                ycrusher_input.WriteLine("0")
+                ycruncher_input.WriteLine("0")
             End If
             If StringaOUT = "  1     Multi-Threaded" Then
                 If MultiThread Then
-                    ycrusher_input.WriteLine("1")
+                    ycruncher_input.WriteLine("1")
                 Else
-                    ycrusher_input.WriteLine("0")
+                    ycruncher_input.WriteLine("0")
                 End If
             End If
             If StringaOUT = "  0     I prefer SuperPi sizes... (1M, 2M, 4M...)" Then
                 If DecimaliEstesi Then
-                    ycrusher_input.WriteLine("0")
+                    ycruncher_input.WriteLine("0")
                 End If
-                ycrusher_input.WriteLine(Decimali)
+                ycruncher_input.WriteLine(Decimali)
             End If
             If StringaOUT.StartsWith("Total Time (with output + verify):") Then
                 ' 34 is the length of the label. "...verify):  12.345 seconds" yields "12.345".
@@ -176,7 +176,7 @@ Public Class FRM_PI
                 Try
                     ' This handler runs off the UI thread. The message box blocks further output
                     ' until it is dismissed.
-                    MsgBox(FRM_TempAndStress.STR(58) + Tempo + FRM_TempAndStress.STR(86) + Chr(13) + Chr(10) + FRM_TempAndStress.STR(59), vbOKOnly + vbInformation, FRM_TempAndStress.STR(60))
+                    MsgBox(FRM_TempAndStress.STR(58) + Tempo + FRM_TempAndStress.STR(86) + vbCrLf + FRM_TempAndStress.STR(59), vbOKOnly + vbInformation, FRM_TempAndStress.STR(60))
                 Catch ex As Exception
                     MsgBox(ex.ToString)
                 End Try
