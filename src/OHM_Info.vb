@@ -46,7 +46,7 @@ Public Class OHM_Info
                 S.Hardware.Update()
 
                 ' The "Total" load sensor is left out so that only per-core loads are counted.
-                If S.Hardware.HardwareType = HardwareType.CPU And S.SensorType = SensorType.Load And Not S.Name.ToString.Contains("Total") Then
+                If S.Hardware.HardwareType = HardwareType.CPU And S.SensorType = SensorType.Load And Not S.Name.Contains("Total") Then
                     NumeroCore = NumeroCore + 1
                 End If
             Next
@@ -84,7 +84,7 @@ Public Class OHM_Info
                                 ' TempCore at 0 and has no slot.
                                 TempCore = 0
                                 For I = 1 To NumeroCore
-                                    If S.Name.ToString.Contains("#" & CStr(I)) Then TempCore = I
+                                    If S.Name.Contains("#" & CStr(I)) Then TempCore = I
                                 Next
                                 ' The cores of each CPU follow those of the CPU before, counted
                                 ' from 1, so slot 0 stays unused; CPU 2, core 3 of 4 lands in slot 7.
@@ -96,7 +96,7 @@ Public Class OHM_Info
                             If S.SensorType = SensorType.Temperature Then
                                 TempCore = 0
                                 For I = 1 To NumeroCore
-                                    If S.Name.ToString.Contains("#" & CStr(I)) Then TempCore = I
+                                    If S.Name.Contains("#" & CStr(I)) Then TempCore = I
                                 Next
                                 If TempCore > 0 Then
                                     Temperatura((TempCPU - 1) * NumeroCore + TempCore) = CDbl(S.Value)
@@ -105,7 +105,7 @@ Public Class OHM_Info
                             End If
 
                             If S.SensorType = SensorType.Clock Then
-                                If Not S.Name.ToString.Contains("Bus") Then
+                                If Not S.Name.Contains("Bus") Then
                                     NumeroClock = NumeroClock + 1
                                     If Frequenza <> 0 Then
                                         ' The running mean of the core clocks: 3000, 3200 and
@@ -138,7 +138,7 @@ Public Class OHM_Info
 
                     For Each S As OpenHardwareMonitor.Hardware.ISensor In SH.Sensors
                         ' If several sensors match, the last one read wins.
-                        If S.Name.ToString.Contains("CPU VCore") Then VCore = S.Value
+                        If S.Name.Contains("CPU VCore") Then VCore = S.Value
                     Next
                 Next
             End If
