@@ -41,7 +41,7 @@ Public Class FRM_TempAndStress
     Public Sub Avvio()
         Svuota_Cartella("Linpack\Input")
         Try
-            'OpenHardwarwMonitor
+            'OpenHardwareMonitor
             MioComputer = New Hardware.Computer
             MioComputer.Open()
             MioComputer.CPUEnabled = True
@@ -133,11 +133,9 @@ ByVal windowTitle As String) As IntPtr
     ''' </summary>
     Public Function Handle_a_ID(ByVal HandleFinestra As Long) As Long
         Dim hWnd As IntPtr = CType(HandleFinestra, IntPtr)
-        Dim id As Long
-        Dim PID As Integer = CInt(id)
+        Dim PID As Integer
         GetWindowThreadProcessId(hWnd, PID)
-        id = CLng(PID)
-        Return id
+        Return PID
     End Function
 
     ''' <summary>
@@ -695,7 +693,7 @@ ByVal windowTitle As String) As IntPtr
         LST_Stress.Items.Add(riga)
     End Sub
     Private Sub TXT_RAM_o_LOOP_Premuto_Invio(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TXT_Loop.KeyPress, TXT_RAM.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             BTN_StartStop.PerformClick()
         End If
