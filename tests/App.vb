@@ -16,7 +16,10 @@ Public Class App
         Thread.CurrentCulture = New Globalization.CultureInfo(culture)
         Dim before As List(Of Form) = Forms()
         Thread.Start()
-        Main = WaitFor(Function() Forms.OfType(Of FRM_TempAndStress).FirstOrDefault(Function(f) f.Visible And Not before.Contains(f)))
+        ' Mono shows the window before its Load runs; IsLoaded is set once Load has ended. The window is
+        ' then handed on once it is the active one, which is what the screenshot captures.
+        Main = WaitFor(Function() Forms.OfType(Of FRM_TempAndStress).FirstOrDefault(Function(f) CBool(Part(f, "IsLoaded")) And Not before.Contains(f)))
+        WaitFor(Function() Ui(Function() Form.ActiveForm Is Main))
     End Sub
 
     ''' <summary>The program's open windows.</summary>
